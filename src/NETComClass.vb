@@ -213,7 +213,7 @@ Public Class NETComClass
 
 
     '/// hauteur auto
-    <System.ComponentModel.Browsable(False), GlobalizedCategoryAttribute("CAT_DIMENSIONS"), System.ComponentModel.TypeConverter(GetType(TrueFalseConverter))>
+    <GlobalizedCategoryAttribute("CAT_DIMENSIONS"), System.ComponentModel.TypeConverter(GetType(TrueFalseConverter))>
     Public Overloads Property AutoHeight() As Boolean
         Get
             Return m_object.autoheight
