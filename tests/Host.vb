@@ -17,19 +17,56 @@ Module Host
     End Function
 
     ''' <summary>
-    ''' When a form of type T opens, hands it to the person's answer.
+    ''' When a form of type T (and of the given type name, if any) shows, hands it to the
+    ''' person's answer.
     ''' </summary>
-    Sub Answer(Of T As Form)(ByVal reply As Action(Of T))
+    Sub Answer(Of T As Form)(ByVal reply As Action(Of T), Optional ByVal typeName As String = Nothing)
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 For Each frm As Form In Application.OpenForms
-                                    If TypeOf frm Is T AndAlso frm.Visible Then
+                                    If TypeOf frm Is T AndAlso frm.Visible AndAlso (typeName Is Nothing OrElse frm.GetType().Name = typeName) Then
                                         tm.Stop()
-                                        reply(CType(frm, T))
+                                        Try
+                                            reply(CType(frm, T))
+                                        Catch ex As Exception
+                                            ' A failed answer closes the dialog, so the test ends and fails.
+                                            Console.WriteLine(ex)
+                                            frm.DialogResult = DialogResult.Abort
+                                        End Try
                                         Return
                                     End If
                                 Next
                             End Sub
         tm.Start()
     End Sub
+
+    ''' <summary>
+    ''' When a message box shows, gives its text to seen and closes it with OK.
+    ''' </summary>
+    Sub AnswerMessage(ByVal seen As List(Of String))
+        Answer(Of Form)(Sub(box)
+                            seen.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
+                            box.DialogResult = DialogResult.OK
+                        End Sub, "MessageBoxForm")
+    End Sub
+
+    ''' <summary>
+    ''' Calls a control's own handler of a window event (OnActivated, OnKeyUp, OnLostFocus,
+    ''' ProcessDialogKey...), as the window system does when a person acts. Under Xvfb with no
+    ''' window manager, Mono never activates a window, so the tests give the activation a
+    ''' desktop gives.
+    ''' </summary>
+    Function Raise(ByVal ctl As Control, ByVal name As String, ByVal arg As Object) As Object
+        Dim t As Type = ctl.GetType()
+        Dim m As Reflection.MethodInfo = Nothing
+        While m Is Nothing
+            m = t.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        End While
+        Return m.Invoke(ctl, {arg})
+    End Function
+
+    Function Res(ByVal key As String) As String
+        Return New Resources.ResourceManager("LMWebCreatorPageRes11.strings", GetType(FormPassword).Assembly).GetString(key)
+    End Function
 End Module
