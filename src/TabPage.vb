@@ -145,6 +145,11 @@ Public Class TabPage
             txtFilename.Text = m_objwrp.Filename
             TextTitle.Text = m_objwrp.CaptionTitle
 
+            ' Reset runs Init again for another page, so the lists are filled anew.
+            For Each cb As ComboBox In New ComboBox() {ComboWebResLang, cbRepeatMode, cbHoriMode, cbHoriOffsetMode, cbHoriOffsetPX, cbVertiMode, cbVertiOffsetMode, cbVertiOffsetPX, cbSizeMode, cbSizeWidthPX, cbSizeHeightPX}
+                cb.Items.Clear()
+            Next
+
             'web res lang
             'charge les versions du pages    
             ComboWebResLang.Items.Add(New LangItem(Me, "nl")) 'nl
@@ -181,16 +186,17 @@ Public Class TabPage
             End If
 
             PanelGradient.Visible = True
+            ' The box and the image group are set in both modes, since Reset may come from
+            ' another page.
+            LmBackgroundFile.Text = m_objwrp.BackgroundFile
+            PanelGrpBkFile.Enabled = m_bGradientType
             If Not m_bGradientType Then
                 'DEGRADES DE COULEURS
                 RadioColor.Checked = True
-                ' In image mode PanelGrpBkFile is not touched here and keeps its designer state.
-                PanelGrpBkFile.Enabled = False
                 PanelGradient.Enabled = True
                 UcLibBGColor2.Enabled = (m_objwrp.GradientStyle <> 0)
             Else
                 RadioBkFilename.Checked = True
-                LmBackgroundFile.Text = m_objwrp.BackgroundFile
                 PanelGradient.Enabled = False
                 UcLibBGColor2.Enabled = False
             End If

@@ -69,4 +69,66 @@ Module Host
     Function Res(ByVal key As String) As String
         Return New Resources.ResourceManager("LMWebCreatorPageRes11.strings", GetType(FormPassword).Assembly).GetString(key)
     End Function
+
+    ''' <summary>
+    ''' When the open-file dialog shows, picks the file, or cancels when path is Nothing.
+    ''' </summary>
+    Sub AnswerFile(ByVal path As String)
+        Answer(Of Form)(Sub(dlg)
+                            ' The dialog lists its folder after it shows; a person waits for it.
+                            Dim ready As Date = Now.AddMilliseconds(800)
+                            While Now < ready
+                                Application.DoEvents()
+                                Threading.Thread.Sleep(20)
+                            End While
+                            Dim buttons As New Dictionary(Of String, Button)
+                            For Each c As Control In dlg.Controls
+                                If TypeOf c Is Button Then buttons(c.Text) = CType(c, Button)
+                                If c.GetType() Is GetType(ComboBox) AndAlso c.Text = "" Then c.Text = path
+                            Next
+                            buttons(If(path Is Nothing, "Cancel", "Open")).PerformClick()
+                        End Sub, "DialogForm")
+    End Sub
+
+    ''' <summary>
+    ''' When the mask dialog (or the library picker) shows, gives it a source image and masks
+    ''' (colour, file, colour, file...) and presses OK; seen gets the masks it showed.
+    ''' </summary>
+    Sub AnswerMasks(ByVal source As String, ByVal masks() As String, Optional ByVal seen As List(Of String) = Nothing)
+        Answer(Of FormMaskAdmin)(Sub(f)
+                                     For i As Integer = 0 To f.GetMaskCount - 1
+                                         Dim strColor As String = "", strFile As String = ""
+                                         f.GetMask(i, strColor, strFile)
+                                         If seen IsNot Nothing Then seen.AddRange({strColor, strFile})
+                                     Next
+                                     f.Source = source
+                                     f.gridMasks.Rows.Clear()
+                                     For i As Integer = 0 To masks.Length - 1 Step 2
+                                         f.PushMask(masks(i), masks(i + 1))
+                                     Next
+                                     f.DialogResult = DialogResult.OK
+                                 End Sub)
+    End Sub
+
+    ''' <summary>A person picks a colour in one of the host's colour combos.</summary>
+    Sub PickColor(ByVal combo As UCLibColorCombo, ByVal strColor As String)
+        combo.ComboColor.SelectedItem = strColor
+        Raise(combo.ComboColor, "OnSelectionChangeCommitted", EventArgs.Empty)
+    End Sub
+
+    Private m_images As String
+
+    ''' <summary>A new image file of the given size, in a folder of the run's own.</summary>
+    Function NewImage(ByVal width As Integer, ByVal height As Integer) As String
+        If m_images Is Nothing Then
+            m_images = IO.Path.Combine(IO.Path.GetTempPath(), "pageres-tests")
+            If IO.Directory.Exists(m_images) Then IO.Directory.Delete(m_images, True)
+            IO.Directory.CreateDirectory(m_images)
+        End If
+        Dim path As String = IO.Path.Combine(m_images, Guid.NewGuid().ToString("N") & ".png")
+        Using bmp As New Bitmap(width, height)
+            bmp.Save(path, Imaging.ImageFormat.Png)
+        End Using
+        Return path
+    End Function
 End Module

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 
 Public Class PasswordTests
     Private ReadOnly m_kernel As CLMKernel = NewSite()

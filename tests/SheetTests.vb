@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 Public Class SheetTests
     Private Function Sheet(ByVal page As CLMPage, ByRef grid As PropertyGrid) As NETComClass
         Dim kernel As CLMKernel = Nothing

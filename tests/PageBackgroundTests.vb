@@ -1,0 +1,70 @@
+Public Class PageBackgroundTests
+    Private ReadOnly m_kernel As CLMKernel = NewSite()
+    Private ReadOnly m_page As CLMPage = m_kernel.Pages(0)
+
+    ''' <summary>Shows the dialog as the host does; the person acts in it and presses OK.</summary>
+    Private Function Edit(ByVal act As Action(Of FormPageBackground)) As DialogResult
+        Answer(Of FormPageBackground)(Sub(f)
+                                          Raise(f, "OnActivated", EventArgs.Empty)
+                                          act(f)
+                                          f.ButOk.PerformClick()
+                                      End Sub)
+        Return New FormPageBackground(m_page).ShowDialog()
+    End Function
+
+    Private Function Masks() As List(Of String)
+        Dim n As Integer, list As New List(Of String)
+        m_page.GetNMasks(n)
+        For i As Integer = 0 To n - 1
+            Dim strFile As String = "", strColor As String = ""
+            m_page.GetMask(i, strFile, strColor)
+            list.AddRange({strFile, strColor})
+        Next
+        Return list
+    End Function
+
+    <Fact>
+    Public Sub B1_ImageFileThenColourWithUndo()
+        Dim path As String = NewImage(40, 30)
+        m_page.BackgroundFile = NewImage(50, 40)
+        Assert.Equal(DialogResult.OK, Edit(Sub(f)
+                                               AnswerFile(path)
+                                               f.butFNSelUp.PerformClick()
+                                           End Sub))
+        Assert.Equal(path, m_page.BackgroundFile)
+
+        m_page.AddMask("m1.png", "#FF0000")
+        Edit(Sub(f)
+                 f.RadioColor.Checked = True
+                 PickColor(f.UcLibBGColor, "#000000")
+             End Sub)
+        Dim src As String = Nothing
+        m_page.GetMaskSource(src)
+        Assert.Equal({"#000000", "", ""}, {m_page.BGColor, m_page.BackgroundFile, src})
+        Assert.Empty(Masks())
+        Assert.Equal({"PushUndoModifyObject index.html", "RegenerateObjects"}, m_kernel.Calls.Skip(2))
+    End Sub
+
+    <Fact>
+    Public Sub B1_MasksFromTheLibraryAndTheMaskDialogAreStoredOnce()
+        m_page.SetMaskSource("old.png")
+        m_page.AddMask("a.png", "#FF0000")
+        m_page.AddMask("b.png", "#00FF00")
+        Edit(Sub(f) f.UcLibBGColor.Couleur = f.UcLibBGColor.Couleur)
+        Assert.Equal({"a.png", "#FF0000", "b.png", "#00FF00"}, Masks())
+
+        Dim seen As New List(Of String)
+        Edit(Sub(f)
+                 AnswerMasks("src.png", {"#FF0000", "m1.png"})
+                 f.btnSelFromLib.PerformClick()
+                 AnswerMasks("src.png", {"#FF0000", "m1.png", "#000000", "m2.png"}, seen)
+                 f.butMask.PerformClick()
+                 PickColor(f.UcLibColorCombo2, "#FFFFFF")
+             End Sub)
+        Dim src As String = Nothing
+        m_page.GetMaskSource(src)
+        Assert.Equal({"#FF0000", "m1.png"}, seen)
+        Assert.Equal("src.png", src)
+        Assert.Equal({"m1.png", "#FF0000", "m2.png", "#FFFFFF"}, Masks())
+    End Sub
+End Class
