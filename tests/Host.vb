@@ -131,4 +131,16 @@ Module Host
         End Using
         Return path
     End Function
+
+    ''' <summary>
+    ''' Shows a dialog of the plug-in as the host does; the person acts in it and presses OK.
+    ''' </summary>
+    Function Edit(Of T As Form)(ByVal dialog As T, ByVal act As Action(Of T)) As DialogResult
+        Answer(Of T)(Sub(f)
+                         Raise(f, "OnActivated", EventArgs.Empty)
+                         act(f)
+                         CType(f.Controls.Find("ButOk", True)(0), Button).PerformClick()
+                     End Sub)
+        Return dialog.ShowDialog()
+    End Function
 End Module

@@ -8,14 +8,8 @@ Public Class MediumDetectionTests
         Return {nFor, strDesktop, strMobile, strTablet, blnActive}
     End Function
 
-    ''' <summary>Shows the dialog as the host does; the person acts in it and presses OK.</summary>
     Private Function Edit(ByVal act As Action(Of FormMediumDetection)) As DialogResult
-        Answer(Of FormMediumDetection)(Sub(f)
-                                           Raise(f, "OnActivated", EventArgs.Empty)
-                                           act(f)
-                                           f.ButOk.PerformClick()
-                                       End Sub)
-        Return New FormMediumDetection(m_page).ShowDialog()
+        Return Host.Edit(New FormMediumDetection(m_page), act)
     End Function
 
     <Fact>

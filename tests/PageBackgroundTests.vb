@@ -2,14 +2,8 @@ Public Class PageBackgroundTests
     Private ReadOnly m_kernel As CLMKernel = NewSite()
     Private ReadOnly m_page As CLMPage = m_kernel.Pages(0)
 
-    ''' <summary>Shows the dialog as the host does; the person acts in it and presses OK.</summary>
     Private Function Edit(ByVal act As Action(Of FormPageBackground)) As DialogResult
-        Answer(Of FormPageBackground)(Sub(f)
-                                          Raise(f, "OnActivated", EventArgs.Empty)
-                                          act(f)
-                                          f.ButOk.PerformClick()
-                                      End Sub)
-        Return New FormPageBackground(m_page).ShowDialog()
+        Return Host.Edit(New FormPageBackground(m_page), act)
     End Function
 
     Private Function Masks() As List(Of String)
