@@ -143,4 +143,16 @@ Module Host
                      End Sub)
         Return dialog.ShowDialog()
     End Function
+
+    ''' <summary>The page's masks, as file, colour, file, colour...</summary>
+    Function Masks(ByVal page As CLMPage) As List(Of String)
+        Dim n As Integer, list As New List(Of String)
+        page.GetNMasks(n)
+        For i As Integer = 0 To n - 1
+            Dim strFile As String = "", strColor As String = ""
+            page.GetMask(i, strFile, strColor)
+            list.AddRange({strFile, strColor})
+        Next
+        Return list
+    End Function
 End Module

@@ -6,17 +6,6 @@ Public Class PageBackgroundTests
         Return Host.Edit(New FormPageBackground(m_page), act)
     End Function
 
-    Private Function Masks() As List(Of String)
-        Dim n As Integer, list As New List(Of String)
-        m_page.GetNMasks(n)
-        For i As Integer = 0 To n - 1
-            Dim strFile As String = "", strColor As String = ""
-            m_page.GetMask(i, strFile, strColor)
-            list.AddRange({strFile, strColor})
-        Next
-        Return list
-    End Function
-
     <Fact>
     Public Sub B1_ImageFileThenColourWithUndo()
         Dim path As String = NewImage(40, 30)
@@ -35,7 +24,7 @@ Public Class PageBackgroundTests
         Dim src As String = Nothing
         m_page.GetMaskSource(src)
         Assert.Equal({"#000000", "", ""}, {m_page.BGColor, m_page.BackgroundFile, src})
-        Assert.Empty(Masks())
+        Assert.Empty(Masks(m_page))
         Assert.Equal({"PushUndoModifyObject index.html", "RegenerateObjects"}, m_kernel.Calls.Skip(2))
     End Sub
 
@@ -45,7 +34,7 @@ Public Class PageBackgroundTests
         m_page.AddMask("a.png", "#FF0000")
         m_page.AddMask("b.png", "#00FF00")
         Edit(Sub(f) f.UcLibBGColor.Couleur = f.UcLibBGColor.Couleur)
-        Assert.Equal({"a.png", "#FF0000", "b.png", "#00FF00"}, Masks())
+        Assert.Equal({"a.png", "#FF0000", "b.png", "#00FF00"}, Masks(m_page))
 
         Dim seen As New List(Of String)
         Edit(Sub(f)
@@ -59,6 +48,6 @@ Public Class PageBackgroundTests
         m_page.GetMaskSource(src)
         Assert.Equal({"#FF0000", "m1.png"}, seen)
         Assert.Equal("src.png", src)
-        Assert.Equal({"m1.png", "#FF0000", "m2.png", "#FFFFFF"}, Masks())
+        Assert.Equal({"m1.png", "#FF0000", "m2.png", "#FFFFFF"}, Masks(m_page))
     End Sub
 End Class

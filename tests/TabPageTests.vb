@@ -4,15 +4,14 @@ Public Class TabPageTests
     Private ReadOnly m_kernel As CLMKernel = NewSite()
     Private ReadOnly m_page As CLMPage = m_kernel.Pages(0)
     Private ReadOnly m_host As New Form With {.ClientSize = New Size(400, 700)}
-    Private m_tab As PageTab
 
     ''' <summary>Opens the tab on the page as the host does, in a shown window.</summary>
     Private Function Open() As PageTab
-        m_tab = New PageTab(m_page, "en-US")
-        m_host.Controls.Add(m_tab)
+        Dim t As New PageTab(m_page, "en-US")
+        m_host.Controls.Add(t)
         m_host.Show()
-        m_tab.Init()
-        Return m_tab
+        t.Init()
+        Return t
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -21,7 +20,6 @@ Public Class TabPageTests
 
     ''' <summary>The page's fifteen advanced background settings.</summary>
     Private Function Advanced() As Object()
-        Dim v(14) As Object
         Dim n0, n2, n3, n4, n6, n9, n11, n13 As Integer, b1, b5, b7, b8, b10, b12, b14 As Boolean
         m_page.GetBackgroundAdvancedSettings(n0, b1, n2, n3, n4, b5, n6, b7, b8, n9, b10, n11, b12, n13, b14)
         Return {n0, b1, n2, n3, n4, b5, n6, b7, b8, n9, b10, n11, b12, n13, b14}
@@ -107,9 +105,8 @@ Public Class TabPageTests
 
         m_page.AddMask("m1.png", "#FF0000")
         t.RadioColor.Checked = True
-        Dim n As Integer
-        m_page.GetNMasks(n)
-        Assert.Equal({"", "0"}, {m_page.BackgroundFile, CStr(n)})
+        Assert.Equal("", m_page.BackgroundFile)
+        Assert.Empty(Masks(m_page))
         Assert.False(t.PanelGrpBkFile.Enabled)
         Assert.Equal("RegenerateObjects", m_kernel.Calls.Last())
     End Sub
@@ -145,10 +142,10 @@ Public Class TabPageTests
 
         AnswerMasks("src.png", {"#FF0000", "m1.png", "#00FF00", "m2.png"})
         t.btnSelFromLib.PerformClick()
-        Dim n As Integer, src As String = ""
-        m_page.GetNMasks(n)
+        Dim src As String = ""
         m_page.GetMaskSource(src)
-        Assert.Equal({"", "src.png", "2"}, {m_page.BackgroundFile, src, CStr(n)})
+        Assert.Equal({"", "src.png"}, {m_page.BackgroundFile, src})
+        Assert.Equal({"m1.png", "#FF0000", "m2.png", "#00FF00"}, Masks(m_page))
         Assert.Contains("ReGenerate index.html", m_kernel.Calls)
         Assert.Equal({"#FF0000", "#00FF00"}, {t.UcLibColorCombo1.Couleur, t.UcLibColorCombo2.Couleur})
     End Sub
@@ -167,13 +164,7 @@ Public Class TabPageTests
         PickColor(t.UcLibColorCombo2, "#FFFFFF")
         t.UcLibColorCombo1.ComboColor.Text = "#123456"
         Raise(t.UcLibColorCombo1.ComboColor, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-        Dim masks As New List(Of String)
-        For i As Integer = 0 To 1
-            Dim strFile As String = "", strColor As String = ""
-            m_page.GetMask(i, strFile, strColor)
-            masks.AddRange({strFile, strColor})
-        Next
-        Assert.Equal({"m1.png", "#123456", "m2.png", "#FFFFFF"}, masks)
+        Assert.Equal({"m1.png", "#123456", "m2.png", "#FFFFFF"}, Masks(m_page))
         ' The new colour joined the palette, and the other combo offers it.
         Assert.Contains("#123456", t.UcLibColorCombo2.ComboColor.Items.Cast(Of String))
     End Sub
