@@ -87,6 +87,13 @@ Public Class FormMediumDetection
     Private Sub ButOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOk.Click
         ' The undo entry is pushed before the page is changed.
         Call m_kernel.PushUndoModifyObject(m_page, False)
+        ' Clearing all paths keeps the rule used when loading: all paths empty means standard
+        ' detection, in either layout.
+        If DefaultDetectionCheckbox.Checked Then
+            LmPathBoxDesktop.Text = ""
+            LmPathBoxMobile.Text = ""
+            LmPathBoxiPad.Text = ""
+        End If
         If LMWebCreatorCommon.CoreCtx.IsMobile = False Then
             ' The path for the device the page is designed for is always saved empty.
             Select Case ComboDeseignFor.SelectedIndex
@@ -98,13 +105,6 @@ Public Class FormMediumDetection
                     LmPathBoxiPad.Text = ""
             End Select
 
-            ' Clearing all paths keeps the rule used when loading: all paths empty means standard
-            ' detection.
-            If DefaultDetectionCheckbox.Checked Then
-                LmPathBoxDesktop.Text = ""
-                LmPathBoxMobile.Text = ""
-                LmPathBoxiPad.Text = ""
-            End If
             m_page.SetMediumDetection(ComboDeseignFor.SelectedIndex, LmPathBoxDesktop.Text, LmPathBoxMobile.Text, LmPathBoxiPad.Text, CheckMediumDetection.Checked)
         Else
             ' In the mobile context, the target is always saved as 1, and only the desktop path is

@@ -78,7 +78,6 @@ Public Class FormPageBackground
 
             UcLibColorCombo1.Init(m_kernel)
             UcLibColorCombo2.Init(m_kernel)
-            UpdateMaskColors()
 
 
             UcLibBGColor.Couleur = m_page.BGColor
@@ -95,6 +94,7 @@ Public Class FormPageBackground
             Next i
 
             m_page.GetMaskSource(m_masks.filename_src)
+            UpdateMaskColors()
 
             Dim is_bk_file As Boolean = False
             ' n is an Integer, so any nonzero mask count counts as true. A page with masks but no
@@ -203,6 +203,7 @@ Public Class FormPageBackground
                     m_masks.Items.Add(curMask)
 
                 Next i
+                UpdateMaskColors()
                 ' While masks are in use, the file box is shown empty.
                 LmBackgroundFile.Text = m_BackgroundFile
             Else

@@ -306,6 +306,7 @@ Public Class TabPage
                 txHoriOffsetValue.Enabled = False
                 cbHoriOffsetPX.Enabled = False
             Else
+                cbHoriOffsetMode.Enabled = True
                 If cbHoriOffsetMode.Text = "+" Then
                     txHoriOffsetValue.Enabled = True
                     cbHoriOffsetPX.Enabled = True
@@ -320,6 +321,7 @@ Public Class TabPage
                 txVertiOffsetValue.Enabled = False
                 cbVertiOffsetPX.Enabled = False
             Else
+                cbVertiOffsetMode.Enabled = True
                 If cbVertiOffsetMode.Text = "+" Then
                     txVertiOffsetValue.Enabled = True
                     cbVertiOffsetPX.Enabled = True

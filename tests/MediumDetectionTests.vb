@@ -68,6 +68,10 @@ Public Class MediumDetectionTests
                  End Sub)
             Assert.Equal(New Object() {"Mobile", False}, offered)
             Assert.Equal(New Object() {1, "https://example.org/", "", "", True}, Detection())
+
+            ' Standard stores the desktop path empty here too.
+            Edit(Sub(f) f.DefaultDetectionCheckbox.Checked = True)
+            Assert.Equal(New Object() {1, "", "", "", True}, Detection())
         Finally
             LMWebCreatorCommon.CoreCtx.IsMobile = False
         End Try

@@ -33,20 +33,25 @@ Public Class PageBackgroundTests
         m_page.SetMaskSource("old.png")
         m_page.AddMask("a.png", "#FF0000")
         m_page.AddMask("b.png", "#00FF00")
-        Edit(Sub(f) f.UcLibBGColor.Couleur = f.UcLibBGColor.Couleur)
+        ' The mask colour combos show the masks the dialog holds, on opening and after the library.
+        Dim shown As New List(Of Object)
+        Edit(Sub(f) shown.AddRange({f.UcLibColorCombo1.Visible, f.UcLibColorCombo1.Couleur, f.UcLibColorCombo2.Visible, f.UcLibColorCombo2.Couleur}))
         Assert.Equal({"a.png", "#FF0000", "b.png", "#00FF00"}, Masks(m_page))
+        Assert.Equal(New Object() {True, "#FF0000", True, "#00FF00"}, shown)
 
         Dim seen As New List(Of String)
         Edit(Sub(f)
-                 AnswerMasks("src.png", {"#FF0000", "m1.png"})
+                 AnswerMasks("src.png", {"#0000FF", "m1.png"})
                  f.btnSelFromLib.PerformClick()
+                 shown = New List(Of Object) From {f.UcLibColorCombo1.Visible, f.UcLibColorCombo1.Couleur, f.UcLibColorCombo2.Visible}
                  AnswerMasks("src.png", {"#FF0000", "m1.png", "#000000", "m2.png"}, seen)
                  f.butMask.PerformClick()
                  PickColor(f.UcLibColorCombo2, "#FFFFFF")
              End Sub)
         Dim src As String = Nothing
         m_page.GetMaskSource(src)
-        Assert.Equal({"#FF0000", "m1.png"}, seen)
+        Assert.Equal(New Object() {True, "#0000FF", False}, shown)
+        Assert.Equal({"#0000FF", "m1.png"}, seen)
         Assert.Equal("src.png", src)
         Assert.Equal({"m1.png", "#FF0000", "m2.png", "#FFFFFF"}, Masks(m_page))
     End Sub

@@ -251,10 +251,12 @@ Public Class TabPageTests
         Dim other As CLMPage = m_kernel.Pages(1)
         other.CaptionTitle = "Contact"
         other.BackgroundFile = "photo.png"
+        ' The first page is centred both ways; the other is placed top left, where "+" can be chosen.
+        m_page.SetBackgroundAdvancedSettings(0, False, 1, 1, 0, False, 0, False, False, 0, False, 0, False, 0, False)
         Dim t As PageTab = Open()
         t.Reset(other)
         Assert.Equal({"contact.html", "Contact", "photo.png"}, {t.txtFilename.Text, t.TextTitle.Text, t.LmBackgroundFile.Text})
-        Assert.True(t.PanelGrpBkFile.Enabled)
+        Assert.Equal({True, True, True}, {t.PanelGrpBkFile.Enabled, t.cbHoriOffsetMode.Enabled, t.cbVertiOffsetMode.Enabled})
         Assert.Equal({5, 4}, {t.ComboWebResLang.Items.Count, t.cbRepeatMode.Items.Count})
 
         t.TextTitle.Text = "Contact us"
