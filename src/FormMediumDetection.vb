@@ -134,6 +134,7 @@ Public Class FormMediumDetection
         If frm.DialogResult = DialogResult.OK Then
             LmPathBoxDesktop.Text = frm.PageName
         End If
+        frm.Dispose()
     End Sub
     Private Sub butDelPageDesktop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDelPageDesktop.Click
         LmPathBoxDesktop.Text = ""
@@ -156,6 +157,7 @@ Public Class FormMediumDetection
         If frm.DialogResult = DialogResult.OK Then
             LmPathBoxMobile.Text = frm.PageName
         End If
+        frm.Dispose()
     End Sub
     Private Sub butDelPageMobile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDelPageMobile.Click
         LmPathBoxMobile.Text = ""
@@ -175,6 +177,7 @@ Public Class FormMediumDetection
         If frm.DialogResult = DialogResult.OK Then
             LmPathBoxiPad.Text = frm.PageName
         End If
+        frm.Dispose()
     End Sub
     Private Sub butDelPageiPad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDelPageiPad.Click
         LmPathBoxiPad.Text = ""
@@ -266,6 +269,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             LmPathBoxDesktop.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -275,6 +279,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             LmPathBoxMobile.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -284,6 +289,7 @@ Public Class FormMediumDetection
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             LmPathBoxiPad.Text = frm.txtURL.Text
         End If
+        frm.Dispose()
     End Sub
 
 End Class

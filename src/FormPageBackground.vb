@@ -149,6 +149,9 @@ Public Class FormPageBackground
 
         If RadioBkFilename.Checked Then
             m_page.BackgroundFile = LmBackgroundFile.Text
+            ' The page keeps only the masks the dialog holds, which are added again below.
+            m_page.ClearMasks()
+            m_page.SetMaskSource(m_masks.filename_src)
             m_kernel.RegenerateObjects()
         End If
 
@@ -207,9 +210,12 @@ Public Class FormPageBackground
                 ' While masks are in use, the file box is shown empty.
                 LmBackgroundFile.Text = m_BackgroundFile
             Else
+                ' A plain library image replaces the masks.
                 m_BackgroundFile = selImage.Filename
                 LmBackgroundFile.Text = m_BackgroundFile
-
+                m_masks.Items.Clear()
+                m_masks.filename_src = ""
+                UpdateMaskColors()
             End If
         End If
     End Sub
@@ -305,6 +311,7 @@ Public Class FormPageBackground
             UpdateMaskColors()
 
         End If
+        f.Dispose()
 
     End Sub
 

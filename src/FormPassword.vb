@@ -44,14 +44,14 @@ Public Class FormPassword
     End Sub
 
     Private Sub ButOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOk.Click
-        ' The undo step is recorded before any page field is written, so undo restores the earlier
-        ' values.
-        m_kernel.PushUndoModifyObject(m_page, False)
         ' Login and password are required only while protection is on. On failure the dialog stays
-        ' open.
+        ' open and no undo step is recorded.
         If (CheckPassword.Checked = True) AndAlso ((TextLogin.Text = "") Or (TextPassword.Text = "")) Then
             MsgBox(ResMan.GetString("RES_LOGINPASSWORD_EMPTY"), MsgBoxStyle.Exclamation, ResMan.GetString("RES_ERROR"))
         Else
+            ' The undo step is recorded before any page field is written, so undo restores the
+            ' earlier values.
+            m_kernel.PushUndoModifyObject(m_page, False)
             ' This panel's Enabled state always follows CheckPassword, through CheckedChanged and
             ' the initial load.
             m_page.IsPassword = PanelPassword.Enabled
@@ -133,8 +133,9 @@ LblError:
             Close()
             Return True
         ElseIf keyData = Keys.Enter Then
-            ' Enter runs the same checks and save as the OK button.
-            ButOk_Click(Nothing, Nothing)
+            ' Enter first runs the checks of the boxes in use, as leaving a box does, then the same
+            ' checks and save as the OK button.
+            If ValidateChildren(ValidationConstraints.Enabled) Then ButOk_Click(Nothing, Nothing)
             Return True
         Else
             Return MyBase.ProcessDialogKey(keyData)
@@ -152,6 +153,7 @@ LblError:
         If frm.ShowDialog(Me) = DialogResult.OK Then
             txtPageError.Text = frm.PageName
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub txtPageError_TextChanged() Handles txtPageError.TextChanged

@@ -8,6 +8,9 @@ Imports LMWebCreatorKernelRes11
 Public Class NETComClass
     Inherits ClassBasePropertiesObject
 
+    ' The unfiltered list, kept apart from the attribute-filtered one in globalizedProps.
+    Private m_allProps As System.ComponentModel.PropertyDescriptorCollection
+
     Public Sub New()
         MyBase.New()
         ' Localized strings come from the "strings" resource in the assembly of the runtime type,
@@ -19,6 +22,7 @@ Public Class NETComClass
     Public Function SetObject(ByRef obj As Object) As Boolean
         'On récupere la properties de l'objet ici 
         Call SetObjectBase(obj)
+        Return True
     End Function
 
     Public Overrides Sub Init(ByVal _kernel As Object, ByVal _propertygrid As System.Windows.Forms.PropertyGrid)
@@ -26,8 +30,7 @@ Public Class NETComClass
     End Sub
 
     Public Overrides Function DerivedClassGetPropertiesParam(ByVal attributes() As System.Attribute) As System.ComponentModel.PropertyDescriptorCollection
-        ' This method and DerivedClassGetProperties fill the same globalizedProps field once, so
-        ' whichever runs first decides the list both return afterwards.
+        ' The list is built once into globalizedProps; DerivedClassGetProperties keeps its own.
         If MyBase.globalizedProps Is Nothing Then
             '/// on ajoute ce qu'on veux ici 
             Dim objProps As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(Me, attributes, True)
@@ -51,23 +54,23 @@ Public Class NETComClass
 
     Public Overrides Function DerivedClassGetProperties() As System.ComponentModel.PropertyDescriptorCollection
         '/// juste les properties usuelles
-        If globalizedProps Is Nothing Then
+        If m_allProps Is Nothing Then
             '/// on ajoute ce qu'on veux ici 
             Dim objProps As ComponentModel.PropertyDescriptorCollection = ComponentModel.TypeDescriptor.GetProperties(Me, True)
             Dim objProp As System.ComponentModel.PropertyDescriptor
 
-            MyBase.globalizedProps = New System.ComponentModel.PropertyDescriptorCollection(Nothing)
+            m_allProps = New System.ComponentModel.PropertyDescriptorCollection(Nothing)
 
             For Each objProp In objProps
                 ' Only Width on mobile and IsFullWidth are dropped here; LineBreak and
                 ' IsChildsAlign are kept in this unfiltered list.
                 If (Not (LMWebCreatorCommon.CoreCtx.IsMobile And objProp.Name = "Width")) AndAlso objProp.Name <> "IsFullWidth" Then
-                    MyBase.globalizedProps.Add(New LMWebCreatorPageRes11.ObjectPropertyDescriptor(objProp, m_object))
+                    m_allProps.Add(New LMWebCreatorPageRes11.ObjectPropertyDescriptor(objProp, m_object))
                 End If
             Next objProp
         End If
 
-        Return MyBase.globalizedProps
+        Return m_allProps
     End Function
 
     Public Overrides Function getExcludedProperties() As System.Collections.Generic.List(Of String)

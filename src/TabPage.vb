@@ -390,7 +390,10 @@ Public Class TabPage
                 Next
                 m_objwrp.ReGenerate()
             Else
+                ' A plain library image replaces the masks, so they do not coexist with it.
                 m_objwrp.BackgroundFile = objlibImage.Filename
+                m_objwrp.ClearMasks()
+                m_objwrp.SetMaskSource("")
             End If
 
             ' The path shown is read back from the page after ReGenerate, not taken from
@@ -401,12 +404,14 @@ Public Class TabPage
             Try
                 Dim ImageBk As New LMUtilRes11.CBmp(m_objwrp.BackgroundFile)
                 If ImageBk.Active Then
-                    ' Only the text boxes and unit combos get the image size here. A unit combo
-                    ' whose index changes writes its unit at once through its own handler.
+                    ' The boxes and the page get the image size in px. A unit combo whose index
+                    ' changes writes its unit at once through its own handler.
                     txSizeWidthValue.Text = Convert.ToInt32(ImageBk.Width)
                     cbSizeWidthPX.SelectedIndex = 0
                     txSizeHeightValue.Text = Convert.ToInt32(ImageBk.Height)
                     cbSizeHeightPX.SelectedIndex = 0
+                    SetBackgroundValue("SizeWidthValue", ImageBk.Width, False)
+                    SetBackgroundValue("SizeHeightValue", ImageBk.Height, False)
                 End If
             Catch ex As Exception
             End Try
@@ -597,6 +602,7 @@ Public Class TabPage
             UpdateMaskColors()
             m_kernel.RegenerateObjects()
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -1277,6 +1283,7 @@ Public Class TabPage
             ' CInt stores -1 for visible and 0 for hidden. LoadWindowState turns the stored
             ' Integer back into a Boolean, and any nonzero value reads as True.
             regkey.SetValue("Show", CInt(PanelAdvanced.Visible))
+            regkey.Close()
         End If
     End Sub
 
@@ -1308,6 +1315,7 @@ Public Class TabPage
                 ButShowAdvanced.Text = "-"
             End If
             PanelAdvanced.Visible = Show
+            regkey.Close()
         End If
     End Sub
 
@@ -1343,5 +1351,6 @@ Public Class TabPage
         m_kernel.PushUndoModifyObject(m_objwrp, False)
         m_objwrp.Favicon = LmFaviconFile.Text
         m_kernel.UndoPropertyMarkEnd(False)
+        m_kernel.RegenerateObjects()
     End Sub
 End Class

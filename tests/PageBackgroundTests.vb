@@ -54,5 +54,15 @@ Public Class PageBackgroundTests
         Assert.Equal({"#0000FF", "m1.png"}, seen)
         Assert.Equal("src.png", src)
         Assert.Equal({"m1.png", "#FF0000", "m2.png", "#FFFFFF"}, Masks(m_page))
+
+        ' A plain library image replaces the masks.
+        Edit(Sub(f)
+                 AnswerMasks("plain.png", {})
+                 f.btnSelFromLib.PerformClick()
+                 shown = New List(Of Object) From {f.UcLibColorCombo1.Visible}
+             End Sub)
+        Assert.Equal(New Object() {False}, shown)
+        Assert.Equal("plain.png", m_page.BackgroundFile)
+        Assert.Empty(Masks(m_page))
     End Sub
 End Class

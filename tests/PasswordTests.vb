@@ -59,21 +59,28 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub P2_ProtectionWithoutPasswordShowsTheErrorAndStaysOpen()
-        Dim stillOpen As Boolean
+    Public Sub P2_FailedChecksShowTheirErrorAndKeepTheDialogOpen()
+        Dim stillOpen As New List(Of Boolean)
         Answer(Of FormPassword)(Sub(f)
                                     Raise(f, "OnActivated", EventArgs.Empty)
                                     f.TextPassword.Text = ""
                                     AnswerMessage(m_messages)
                                     f.ButOk.PerformClick()
-                                    stillOpen = f.Visible
+                                    stillOpen.Add(f.Visible)
                                     f.TextPassword.Text = "secret"
+                                    ' Enter runs the boxes' own checks before it saves.
+                                    f.TextSessionTime.Text = "ten"
+                                    AnswerMessage(m_messages)
+                                    Raise(f, "ProcessDialogKey", Keys.Enter)
+                                    stillOpen.Add(f.Visible)
+                                    f.TextSessionTime.Text = "15"
                                     f.DialogResult = DialogResult.Cancel
                                 End Sub)
         Call New FormPassword(m_page).ShowDialog()
-        Assert.Equal({Res("RES_LOGINPASSWORD_EMPTY")}, m_messages)
-        Assert.True(stillOpen)
+        Assert.Equal({Res("RES_LOGINPASSWORD_EMPTY"), Res("RES_GENERAL_BAD_SESSIONTIME")}, m_messages)
+        Assert.Equal({True, True}, stillOpen)
         Assert.Equal("secret", m_page.Password)
+        Assert.Equal(900, m_page.TimeSession)
     End Sub
 
     <Fact>

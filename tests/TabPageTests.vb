@@ -134,11 +134,14 @@ Public Class TabPageTests
     Public Sub T7_LibraryImagePlainOrWithMasks()
         Dim plain As String = NewImage(60, 30)
         m_page.BackgroundFile = "old.png"
+        m_page.AddMask("m0.png", "#000000")
         Dim t As PageTab = Open()
         AnswerMasks(plain, {})
         t.btnSelFromLib.PerformClick()
         Assert.Equal(plain, m_page.BackgroundFile)
+        Assert.Empty(Masks(m_page))
         Assert.Equal({"60", "30"}, {t.txSizeWidthValue.Text, t.txSizeHeightValue.Text})
+        Assert.Equal(New Object() {60, False, 30, False}, Advanced().Skip(11).ToArray())
 
         AnswerMasks("src.png", {"#FF0000", "m1.png", "#00FF00", "m2.png"})
         t.btnSelFromLib.PerformClick()
