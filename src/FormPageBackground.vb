@@ -162,7 +162,6 @@ Public Class FormPageBackground
             Dim curMask As Mask
 
             i2 = m_masks.Items.Count
-            m_page.ClearMasks()
             For j = 1 To i2
                 curMask = CType(m_masks.Items.Item(j), Mask)
                 m_page.AddMask(curMask.Filename, curMask.ColorName)
