@@ -201,14 +201,14 @@ Public Class FormMediumDetection
     ''' The two boxes act as a radio pair. Setting the other box re-enters its handler once, which
     ''' assigns the value this box already has, so no further event fires.
     ''' </summary>
-    Private Sub DefaultDetectionCheckbox_CheckedChanged_1(sender As Object, e As EventArgs) Handles DefaultDetectionCheckbox.CheckedChanged
+    Private Sub DefaultDetectionCheckbox_CheckedChanged(sender As Object, e As EventArgs) Handles DefaultDetectionCheckbox.CheckedChanged
         If m_blnInitDone Then
             CustomDetectionCheckBox.Checked = Not DefaultDetectionCheckbox.Checked
             UpdateCustomDetectionControls()
         End If
     End Sub
 
-    Private Sub CustomDetectionCheckBox_CheckedChanged_1(sender As Object, e As EventArgs) Handles CustomDetectionCheckBox.CheckedChanged
+    Private Sub CustomDetectionCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles CustomDetectionCheckBox.CheckedChanged
         If m_blnInitDone Then
             DefaultDetectionCheckbox.Checked = Not CustomDetectionCheckBox.Checked
             UpdateCustomDetectionControls()

@@ -340,7 +340,7 @@ Public Class FormPageBackground
         Next i
     End Sub
 
-    Private Sub UcLibColorComboR1_SettingChanged() Handles UcLibColorCombo1.SettingChanged
+    Private Sub UcLibColorCombo1_SettingChanged() Handles UcLibColorCombo1.SettingChanged
 
         ' Changes raised while the form is still loading are ignored.
         If Not m_blnInitDone Then Return
@@ -379,7 +379,7 @@ Public Class FormPageBackground
 
     End Sub
 
-    Private Sub UcLibColorComboR2_SettingChanged() Handles UcLibColorCombo2.SettingChanged
+    Private Sub UcLibColorCombo2_SettingChanged() Handles UcLibColorCombo2.SettingChanged
 
         If Not m_blnInitDone Then Return
 

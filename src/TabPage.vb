@@ -124,7 +124,7 @@ Public Class TabPage
     Public Sub Init()
         If Not m_blnInitDone Then
             Dim i, index As Integer
-            Dim m_bGradientType As Boolean
+            Dim bBkFile As Boolean
 
             ' The kernel is fetched again because Reset may have supplied a different page.
             m_objwrp.GetKernel(m_kernel)
@@ -174,7 +174,7 @@ Public Class TabPage
             cbBodyGradientStyle.SelectedIndex = m_objwrp.GradientStyle
 
             'Background Image
-            m_bGradientType = False
+            bBkFile = False
             m_objwrp.GetNMasks(index)
 
             ' index is an Integer and the comparison is a Boolean, so this Or is bitwise: True
@@ -182,15 +182,15 @@ Public Class TabPage
             ' For example, two masks and no file gives 2 Or 0 = 2, which means image mode.
             If index Or m_objwrp.BackgroundFile <> "" Then
                 'une image de fond
-                m_bGradientType = True 'image de fond
+                bBkFile = True 'image de fond
             End If
 
             PanelGradient.Visible = True
             ' The box and the image group are set in both modes, since Reset may come from
             ' another page.
             LmBackgroundFile.Text = m_objwrp.BackgroundFile
-            PanelGrpBkFile.Enabled = m_bGradientType
-            If Not m_bGradientType Then
+            PanelGrpBkFile.Enabled = bBkFile
+            If Not bBkFile Then
                 'DEGRADES DE COULEURS
                 RadioColor.Checked = True
                 PanelGradient.Enabled = True
@@ -634,7 +634,7 @@ Public Class TabPage
         Next
     End Sub
 
-    Private Sub UcLibColorComboR1_SettingChanged() Handles UcLibColorCombo1.SettingChanged
+    Private Sub UcLibColorCombo1_SettingChanged() Handles UcLibColorCombo1.SettingChanged
         If m_blnInitDone Then
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             Dim nMask, i As Integer
@@ -661,7 +661,7 @@ Public Class TabPage
         End If
     End Sub
 
-    Private Sub UcLibColorComboR2_SettingChanged() Handles UcLibColorCombo2.SettingChanged
+    Private Sub UcLibColorCombo2_SettingChanged() Handles UcLibColorCombo2.SettingChanged
         If m_blnInitDone Then
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             Dim nMask, i As Integer
@@ -697,7 +697,7 @@ Public Class TabPage
         UcLibColorCombo1.RefreshColors()
     End Sub
 
-    Private Sub UcLibColorBGColor_SettingChanged() Handles UcLibBGColor.SettingChanged
+    Private Sub UcLibBGColor_SettingChanged() Handles UcLibBGColor.SettingChanged
         If m_blnInitDone Then
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_objwrp.BGColor = UcLibBGColor.Couleur
@@ -705,7 +705,7 @@ Public Class TabPage
         End If
     End Sub
 
-    Private Sub UcLibColorBGColor2_SettingChanged() Handles UcLibBGColor2.SettingChanged
+    Private Sub UcLibBGColor2_SettingChanged() Handles UcLibBGColor2.SettingChanged
         If m_blnInitDone Then
             m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_objwrp.BGColor2 = UcLibBGColor2.Couleur
