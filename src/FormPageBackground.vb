@@ -53,9 +53,6 @@ Public Class FormPageBackground
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 
-        ' Current Path of the Application
-        Dim aFile As New FileInfo(System.Windows.Forms.Application.ExecutablePath)
-
         butMask.Visible = True
 
         m_page = pg
@@ -158,11 +155,9 @@ Public Class FormPageBackground
 
         If m_masks.Items.Count Then
             Dim j As Integer
-            Dim i2 As Integer
             Dim curMask As Mask
 
-            i2 = m_masks.Items.Count
-            For j = 1 To i2
+            For j = 1 To m_masks.Items.Count
                 curMask = CType(m_masks.Items.Item(j), Mask)
                 m_page.AddMask(curMask.Filename, curMask.ColorName)
 
@@ -187,8 +182,7 @@ Public Class FormPageBackground
         Dim selImage As FormSelectImage.LibImage
         Dim libUtil As New Util
 
-        Dim bSelIsOk As Boolean = libUtil.GetImageTileFromLibrairie(Me, m_kernel, selImage)
-        If bSelIsOk Then
+        If libUtil.GetImageTileFromLibrairie(Me, m_kernel, selImage) Then
             n = selImage.Masks.Count
 
             ' A library image that has masks is stored as the mask source rather than as the
@@ -283,9 +277,7 @@ Public Class FormPageBackground
 
         For i = 1 To m_masks.Items.Count
             Dim curMask As Mask = CType(m_masks.Items(i), Mask)
-            Dim maskFile As String = curMask.Filename
-            Dim maskColor As String = curMask.ColorName
-            f.PushMask(maskColor, maskFile)
+            f.PushMask(curMask.ColorName, curMask.Filename)
         Next i
 
         f.ShowDialog(Me)
@@ -297,7 +289,7 @@ Public Class FormPageBackground
             Dim i2 As Integer
             Dim newMask As Mask
 
-            For i2 = 0 To CInt(f.GetMaskCount - 1)
+            For i2 = 0 To f.GetMaskCount - 1
                 newMask = New Mask
                 ' Note the argument order: color first, then file. This differs from
                 ' m_page.GetMask, which takes the file first.
@@ -359,8 +351,8 @@ Public Class FormPageBackground
         For i = 1 To n
             Dim curMask As Mask = CType(m_masks.Items.Item(i), Mask)
 
-            Fnames(i - 1) = CStr(curMask.Filename)
-            colors(i - 1) = CStr(curMask.ColorName)
+            Fnames(i - 1) = curMask.Filename
+            colors(i - 1) = curMask.ColorName
         Next i
 
         ' Only the first mask's color changes. File names and the other colors are copied back
@@ -396,8 +388,8 @@ Public Class FormPageBackground
 
         For i = 1 To n
             Dim curMask As Mask = CType(m_masks.Items.Item(i), Mask)
-            Fnames(i - 1) = CStr(curMask.Filename)
-            colors(i - 1) = CStr(curMask.ColorName)
+            Fnames(i - 1) = curMask.Filename
+            colors(i - 1) = curMask.ColorName
         Next i
 
         ' Combo 2 is shown only when there are at least two masks, which keeps index 1 inside the

@@ -21,7 +21,7 @@ Public Class ObjectPropertyDescriptor
                     Case "PageLogin", "PagePassword", "TimeSession", "PasswordPageError"
                         ' Login fields are read-only when the page has no password; otherwise
                         ' control falls through to the base result.
-                        If Not DirectCast(m_object, LMHypPageWRP11.CLMPage).IsPassword Then
+                        If Not .IsPassword Then
                             Return True
                         End If
 

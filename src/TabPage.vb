@@ -25,8 +25,6 @@ Public Class TabPage
 
         InitializeComponent()
 
-        Dim file As New IO.FileInfo(Application.ExecutablePath)
-
         butMask.Visible = True
         m_objwrp = pg
 
