@@ -13,7 +13,7 @@ Public Class MediumDetectionTests
     End Function
 
     <Fact>
-    Public Sub M1_CustomDetectionStoresAPagePerDeviceWithUndo()
+    Public Sub CustomDetectionStoresAPagePerDeviceWithUndo()
         m_page.SetMediumDetection(0, "", "m.html", "t.html", True)
         Dim loaded As Boolean() = Nothing, mobileOpen As Boolean = True
         Assert.Equal(DialogResult.OK, Edit(Sub(f)
@@ -38,7 +38,7 @@ Public Class MediumDetectionTests
     End Sub
 
     <Fact>
-    Public Sub M1_StandardStoresNoPathsAndAPathCanBeCleared()
+    Public Sub StandardStoresNoPathsAndAPathCanBeCleared()
         m_page.SetMediumDetection(2, "d.html", "m.html", "", True)
         Edit(Sub(f) f.butDelPageMobile.PerformClick())
         Assert.Equal(New Object() {2, "d.html", "", "", True}, Detection())
@@ -52,7 +52,7 @@ Public Class MediumDetectionTests
     End Sub
 
     <Fact>
-    Public Sub M2_MobileLayoutOffersOnlyTheDesktopReplacement()
+    Public Sub MobileLayoutOffersOnlyTheDesktopReplacement()
         LMWebCreatorCommon.CoreCtx.IsMobile = True
         Try
             m_page.SetMediumDetection(0, "", "m.html", "t.html", True)

@@ -7,7 +7,7 @@ Public Class PageBackgroundTests
     End Function
 
     <Fact>
-    Public Sub B1_ImageFileThenColourWithUndo()
+    Public Sub ImageFileThenColourWithUndo()
         Dim path As String = NewImage(40, 30)
         m_page.BackgroundFile = NewImage(50, 40)
         Assert.Equal(DialogResult.OK, Edit(Sub(f)
@@ -29,7 +29,7 @@ Public Class PageBackgroundTests
     End Sub
 
     <Fact>
-    Public Sub B1_MasksFromTheLibraryAndTheMaskDialogAreStoredOnce()
+    Public Sub MasksFromTheLibraryAndTheMaskDialogAreStoredOnce()
         m_page.SetMaskSource("old.png")
         m_page.AddMask("a.png", "#FF0000")
         m_page.AddMask("b.png", "#00FF00")

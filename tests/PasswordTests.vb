@@ -12,7 +12,7 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub P1_OkStoresTheProtectionWithOneUndoEntry()
+    Public Sub OkStoresTheProtectionWithOneUndoEntry()
         Dim shown As String = Nothing
         Answer(Of FormPassword)(Sub(f)
                                     Raise(f, "OnActivated", EventArgs.Empty)
@@ -36,7 +36,7 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub P1_EscapeCancelsAndEnterActsAsOk()
+    Public Sub EscapeCancelsAndEnterActsAsOk()
         m_page.PageError = "error.html"
         Answer(Of FormPassword)(Sub(f)
                                     Raise(f, "OnActivated", EventArgs.Empty)
@@ -59,7 +59,7 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub P2_FailedChecksShowTheirErrorAndKeepTheDialogOpen()
+    Public Sub FailedChecksShowTheirErrorAndKeepTheDialogOpen()
         Dim stillOpen As New List(Of Boolean)
         Answer(Of FormPassword)(Sub(f)
                                     Raise(f, "OnActivated", EventArgs.Empty)
@@ -84,7 +84,7 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub P2_InvalidNamesAndSessionTimeShowTheirErrors()
+    Public Sub InvalidNamesAndSessionTimeShowTheirErrors()
         Dim f As New FormPassword(m_page)
         Dim cases As New Dictionary(Of TextBox, String) From {{f.TextLogin, "9lives"}, {f.TextPassword, "pass word"}, {f.TextSessionTime, "ten"}}
         For Each box As TextBox In cases.Keys

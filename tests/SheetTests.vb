@@ -20,7 +20,7 @@ Public Class SheetTests
     End Function
 
     <Fact>
-    Public Sub N1_GridListsAndEditsTheDimensions()
+    Public Sub GridListsAndEditsTheDimensions()
         Dim kernel As CLMKernel = NewSite()
         Dim page As CLMPage = kernel.Pages(0)
         page.w = 500 : page.padding_left = 10 : page.padding_right = 10 : page.min_height = 40
@@ -39,7 +39,7 @@ Public Class SheetTests
     End Sub
 
     <Fact>
-    Public Sub N1_MobileDropsWidthAndOffersAutoHeight()
+    Public Sub MobileDropsWidthAndOffersAutoHeight()
         Dim kernel As CLMKernel = NewSite()
         LMWebCreatorCommon.CoreCtx.IsMobile = True
         Try
@@ -58,7 +58,7 @@ Public Class SheetTests
     End Sub
 
     <Fact>
-    Public Sub N1_PaddingIsUndoneAndReplacesTheFloatingBoxes()
+    Public Sub PaddingIsUndoneAndReplacesTheFloatingBoxes()
         Dim kernel As CLMKernel = NewSite()
         Dim grid As PropertyGrid = Nothing
         Dim props As NETComClass = Sheet(kernel.Pages(0), grid)
@@ -75,7 +75,7 @@ Public Class SheetTests
     End Class
 
     <Fact>
-    Public Sub N2_LoginFollowsThePasswordAndMetatagsTheProjectMeta()
+    Public Sub LoginFollowsThePasswordAndMetatagsTheProjectMeta()
         Dim kernel As CLMKernel = NewSite()
         Dim page As CLMPage = kernel.Pages(0)
         Dim names As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(PageSheet))

@@ -30,7 +30,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T1_OpensOnThePageValues()
+    Public Sub OpensOnThePageValues()
         m_page.CaptionTitle = "Welcome" : m_page.WebResLang = "de" : m_page.BGColor = "#336699" : m_page.BGColor2 = "#FFFFFF"
         m_page.GradientStyle = 1 : m_page.BlockRightClick = True : m_page.Favicon = "fav.ico" : m_page.BackgroundFile = "photo.png"
         m_page.SetBackgroundAdvancedSettings(3, True, 1, 2, 1, True, 5, True, False, 0, False, 320, False, 200, True)
@@ -48,7 +48,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T1_PageWithMasksOpensInImageMode()
+    Public Sub PageWithMasksOpensInImageMode()
         m_page.AddMask("m1.png", "#FF0000")
         Dim t As PageTab = Open()
         Assert.Equal({True, False, True, True, False}, {t.RadioBkFilename.Checked, t.PanelGradient.Enabled, t.PanelGrpBkFile.Enabled, t.UcLibColorCombo1.Visible, t.UcLibColorCombo2.Visible})
@@ -56,7 +56,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T2_TitleCommitsOnceAndEscapeRestoresIt()
+    Public Sub TitleCommitsOnceAndEscapeRestoresIt()
         m_page.CaptionTitle = "Old"
         Dim t As PageTab = Open()
         t.TextTitle.Text = "New title"
@@ -72,7 +72,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T3_LanguageIsStored()
+    Public Sub LanguageIsStored()
         Dim t As PageTab = Open()
         t.ComboWebResLang.SelectedItem = t.ComboWebResLang.Items.Cast(Of PageTab.LangItem).First(Function(i) i.m_lang = "fr")
         Assert.Equal("fr", m_page.WebResLang)
@@ -80,7 +80,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T4_ColoursAndGradientStyle()
+    Public Sub ColoursAndGradientStyle()
         Dim t As PageTab = Open()
         PickColor(t.UcLibBGColor, "#000000")
         t.cbBodyGradientStyle.SelectedIndex = 2
@@ -95,7 +95,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T5_ImageKeepsTheBoxFileAndColourDropsFileAndMasks()
+    Public Sub ImageKeepsTheBoxFileAndColourDropsFileAndMasks()
         m_page.GradientStyle = 1
         Dim t As PageTab = Open()
         t.LmBackgroundFile.Text = "photo.png"
@@ -112,7 +112,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T6_ImageFileSetsItsSize()
+    Public Sub ImageFileSetsItsSize()
         Dim path As String = NewImage(64, 48)
         m_page.SetBackgroundAdvancedSettings(0, False, 0, 0, 1, False, 0, False, False, 0, False, 10, True, 10, True)
         m_page.BackgroundFile = NewImage(50, 40)
@@ -131,7 +131,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T7_LibraryImagePlainOrWithMasks()
+    Public Sub LibraryImagePlainOrWithMasks()
         Dim plain As String = NewImage(60, 30)
         m_page.BackgroundFile = "old.png"
         m_page.AddMask("m0.png", "#000000")
@@ -154,7 +154,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T8_MasksAreEditedAndRecoloured()
+    Public Sub MasksAreEditedAndRecoloured()
         m_page.SetMaskSource("src.png")
         m_page.AddMask("m1.png", "#FF0000")
         Dim t As PageTab = Open()
@@ -173,7 +173,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T9_AdvancedSettingsFollowTheirRules()
+    Public Sub AdvancedSettingsFollowTheirRules()
         Dim path As String = NewImage(64, 48)
         m_page.BackgroundFile = path
         m_page.SetBackgroundAdvancedSettings(0, False, 0, 0, 0, False, 0, False, False, 0, False, 30, False, 20, False)
@@ -211,7 +211,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T10_AdvancedPanelIsRememberedForTheUser()
+    Public Sub AdvancedPanelIsRememberedForTheUser()
         m_page.BackgroundFile = "photo.png"
         Dim t As PageTab = Open()
         Assert.False(t.PanelAdvanced.Visible)
@@ -227,7 +227,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T11_BlockRightClick()
+    Public Sub BlockRightClick()
         Dim t As PageTab = Open()
         t.chkBlockRightClick.Checked = True
         Assert.True(m_page.BlockRightClick)
@@ -235,7 +235,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T12_FaviconIsChosenAndRemoved()
+    Public Sub FaviconIsChosenAndRemoved()
         Dim path As String = NewImage(32, 32)
         m_page.Favicon = NewImage(48, 48)
         Dim t As PageTab = Open()
@@ -250,7 +250,7 @@ Public Class TabPageTests
     End Sub
 
     <Fact>
-    Public Sub T13_ResetShowsAnotherPage()
+    Public Sub ResetShowsAnotherPage()
         Dim other As CLMPage = m_kernel.Pages(1)
         other.CaptionTitle = "Contact"
         other.BackgroundFile = "photo.png"
